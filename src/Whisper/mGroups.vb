@@ -1,0 +1,145 @@
+Imports System
+Imports System.Data.OleDb
+
+Namespace Whisper
+Module mGroups
+    Public Function GetGroupNameFromID(ByVal grpID As String)
+        Try
+            Dim groupIDCommand As New OleDbCommand("SELECT grpName FROM tblGroups WHERE grpID = ?", dbConnection)
+            groupIDCommand.Parameters.AddWithValue("@grpID", grpID)
+            Dim groupID As OleDbDataReader = groupIDCommand.ExecuteReader
+
+            If groupID.HasRows Then
+                groupID.Read()
+                Return groupID.GetValue(0)
+            Else
+                Return False
+            End If
+        Catch ex As Exception
+            MsgBox("mGroups:GetGroupNameFromID" & vbCrLf & ex.Message)
+            Return False
+        End Try
+    End Function
+    Public Function GetGroupIDFromName(ByVal grpName As String)
+        Try
+            Dim groupNameCommand As New OleDbCommand("SELECT grpID FROM tblGroups WHERE grpName = ?", dbConnection)
+            groupNameCommand.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
+            Dim groupName As OleDbDataReader = groupNameCommand.ExecuteReader
+
+            If groupName.HasRows Then
+                groupName.Read()
+                Return groupName.GetValue(0)
+            Else
+                Return False
+            End If
+        Catch ex As Exception
+            MsgBox("mGroups:GetGroupIDFromName" & vbCrLf & ex.Message)
+            Return False
+        End Try
+    End Function
+    Public Function UniqueGroup(ByVal grpName As String)
+        Try
+            Dim uniqueGroupCommand As New OleDbCommand("SELECT * FROM tblGroups WHERE grpName = ?", dbConnection)
+            uniqueGroupCommand.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
+            Dim uniqueGroupReader As OleDbDataReader = uniqueGroupCommand.ExecuteReader
+
+            If uniqueGroupReader.HasRows Then
+                Return False
+            Else
+                Return True
+            End If
+        Catch ex As Exception
+            MsgBox("mGroups:UniqueGroup" & vbCrLf & ex.Message)
+            Return False
+        End Try
+    End Function
+    Public Function EditGroup(ByVal grpID As Integer, ByVal grpName As String)
+        Try
+            Dim EditGroupCommand As New OleDbCommand("UPDATE tblGroups SET grpName = ? WHERE grpID = " & grpID, dbConnection)
+            EditGroupCommand.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
+            EditGroupCommand.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            MsgBox("mGroups:EditGroup" & vbCrLf & ex.Message)
+            Return False
+        End Try
+
+    End Function
+    Public Function GroupContains(ByVal grpID As Integer) As Boolean
+        Try
+
+            Dim GroupContainsCommand As New OleDbCommand("SELECT pwdID FROM tblPasswords WHERE grpID = " & grpID, dbConnection)
+            Dim GroupContainsReader As OleDbDataReader = GroupContainsCommand.ExecuteReader
+            If GroupContainsReader.HasRows Then Return True Else Return False
+        Catch ex As Exception
+            MsgBox("mGroups:GroupContains" & vbCrLf & ex.Message)
+            Return False
+        End Try
+    End Function
+    Public Function DeleteGroup(ByVal grpID As Integer)
+        Try
+            Dim deleteGroupCommand As New OleDbCommand("DELETE FROM tblGroups WHERE grpID = " & grpID, dbConnection)
+            deleteGroupCommand.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            MsgBox("mGroups:DeleteGroup" & vbCrLf & ex.Message)
+            Return False
+        End Try
+
+    End Function
+    Public Function CreateGroup(ByVal grpName As String)
+        Try
+            Dim timeCreated As DateTime = Now
+            Dim NewGroupCmd As New OleDbCommand("INSERT INTO tblGroups (grpName)  VALUES (?)", dbConnection)
+            NewGroupCmd.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
+            NewGroupCmd.ExecuteNonQuery()
+            NewGroupCmd = New OleDbCommand("SELECT TOP 1 grpID FROM tblGroups ORDER BY grpID DESC", dbConnection)
+            Dim NewRow As OleDbDataReader = NewGroupCmd.ExecuteReader()
+            NewRow.Read()
+            Return NewRow.GetValue(0)
+        Catch ex As Exception
+            MsgBox("mGroup:CreateGroup" & vbCrLf & ex.Message)
+            Return False
+        End Try
+    End Function
+    Public Function GetGroupNames() As ArrayList
+        Dim groupNames As New ArrayList
+        Try
+            Dim groupNamesCommand As New OleDbCommand("SELECT grpName FROM tblGroups", dbConnection)
+            Dim groupNamesReader As OleDbDataReader = groupNamesCommand.ExecuteReader
+            Do While groupNamesReader.Read
+                groupNames.Add(groupNamesReader.GetValue(0))
+            Loop
+            Return groupNames
+        Catch ex As Exception
+            MsgBox("mGroups:GetGroupNames" & vbCrLf & ex.Message)
+            Return Nothing
+        End Try
+    End Function
+    Public Function GetGroupIDs() As ArrayList
+        Dim groupIDs As New ArrayList
+        Try
+            Dim groupIDsCommand As New OleDbCommand("SELECT grpID FROM tblGroups", dbConnection)
+            Dim groupIDsReader As OleDbDataReader = groupIDsCommand.ExecuteReader
+            Do While groupIDsReader.Read
+                groupIDs.Add(groupIDsReader.GetValue(0))
+            Loop
+            Return groupIDs
+        Catch ex As Exception
+            MsgBox("mGroups:GetGroupIDs" & vbCrLf & ex.Message)
+            Return Nothing
+        End Try
+    End Function
+    Public Function GetGroupID(ByVal pwdID As Integer) As Integer
+        Try
+            Dim groupsIDCommand As New OleDbCommand("SELECT grpID FROM tblPasswords WHERE pwdID = " & pwdID, dbConnection)
+            Dim groupsID As OleDbDataReader = groupsIDCommand.ExecuteReader
+            groupsID.Read()
+            Return groupsID.GetValue(0)
+        Catch ex As Exception
+            MsgBox("mGroups:GetGroupID" & vbCrLf & ex.Message)
+            Return Nothing
+        End Try
+    End Function
+End Module
+End Namespace
