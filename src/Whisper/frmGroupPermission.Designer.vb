@@ -123,7 +123,6 @@ Partial Class frmGroupPermission
         '
         'btnAddEdit
         '
-        Me.btnAddEdit.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnAddEdit.Location = New System.Drawing.Point(15, 227)
         Me.btnAddEdit.Name = "btnAddEdit"
         Me.btnAddEdit.Size = New System.Drawing.Size(89, 24)
@@ -133,7 +132,6 @@ Partial Class frmGroupPermission
         '
         'btnRemoveEdit
         '
-        Me.btnRemoveEdit.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnRemoveEdit.Location = New System.Drawing.Point(110, 227)
         Me.btnRemoveEdit.Name = "btnRemoveEdit"
         Me.btnRemoveEdit.Size = New System.Drawing.Size(89, 24)
@@ -143,7 +141,6 @@ Partial Class frmGroupPermission
         '
         'btnRemoveView
         '
-        Me.btnRemoveView.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnRemoveView.Location = New System.Drawing.Point(336, 227)
         Me.btnRemoveView.Name = "btnRemoveView"
         Me.btnRemoveView.Size = New System.Drawing.Size(89, 24)
@@ -153,7 +150,6 @@ Partial Class frmGroupPermission
         '
         'btnAddView
         '
-        Me.btnAddView.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnAddView.Location = New System.Drawing.Point(241, 227)
         Me.btnAddView.Name = "btnAddView"
         Me.btnAddView.Size = New System.Drawing.Size(89, 24)

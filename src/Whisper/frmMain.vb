@@ -432,5 +432,18 @@ Public Class frmMain
         RenameGroup()
     End Sub
 
+    ' Show the permissions of the selected group
+    Private Sub PermissionsToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PermissionsToolStripMenuItem1.Click
+        If ltvGroups.SelectedItems.Count = 1 Then
+            Dim frmPermissions As New frmGroupPermission(ltvGroups.SelectedItems, ltvGroups.SelectedItems(0).Tag)
+            frmPermissions.ShowDialog()
+        End If
+    End Sub
+
+    ' Close the program, as closing this window does
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
 End Class
 End Namespace

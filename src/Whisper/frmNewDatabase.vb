@@ -42,15 +42,14 @@ Public Class frmNewDatabase
         Else
             ' The file path uses the filtered name, while the name as typed is passed on
             ' unchanged.
-            If mDataFile.createDatabase(txtLocation.Text & "\" & mOutput & ".mdb", "", "", txtName.Text) Then
+            If mDataFile.createDatabase(txtLocation.Text & "\" & mOutput & ".mdb", txtDomain.Text, txtAdminGroup.Text, txtName.Text, txtOverridePassword.Text) Then
                 ' Success, so add the database to the database file
                 mDataFile.AddDatabase(txtLocation.Text & "\" & mOutput & ".mdb")
 
                 ' Save it into the settings file to use it as the last database next time
                 mFileAccess.OpenFile(Application.StartupPath & "\settings.ini")
-                ' Only the filtered name is stored here, without the folder or the ".mdb"
-                ' extension.
-                mFileAccess.WriteINI("SETTINGS", "LAST DATABASE", mOutput)
+                ' The name as typed, which is how the login window lists it.
+                mFileAccess.WriteINI("SETTINGS", "LAST DATABASE", txtName.Text)
 
                 ' Bring back the login form
                 frmLogin.Close()

@@ -1,5 +1,6 @@
 Imports System
 Imports System.Data.OleDb
+Imports System.DirectoryServices.AccountManagement
 Namespace Whisper
 Public Module mDataFile
     Public dbConnection As OleDbConnection
@@ -7,7 +8,7 @@ Public Module mDataFile
         Admin = 1
         AdvancedAdmin = 2
     End Enum
-    Public Function createDatabase(ByVal path As String, ByVal adminpassword As String, ByVal advancedadminpassword As String, ByVal dbName As String) As Boolean
+    Public Function createDatabase(ByVal path As String, ByVal domain As String, ByVal adminGroup As String, ByVal dbName As String, ByVal overridePassword As String) As Boolean
         Try
             Dim cat As New ADOX.Catalog
             cat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path)
@@ -17,14 +18,16 @@ Public Module mDataFile
             groupTableCommand.ExecuteNonQuery()
             Dim passwordTableCommand As New OleDbCommand("CREATE TABLE tblPasswords ( pwdID int identity ,pwdName NVarchar(50),grpID int,pwdDescription NVarchar(50),pwdUsername NVarchar(50),pwdPassword NVarchar(50),pwdCreated datetime,pwdCreatedBy NVarchar(50),pwdModified datetime,pwdModifiedBy NVarchar(50),CONSTRAINT [pk_AutoId] PRIMARY KEY (pwdID))", dbConnection)
             passwordTableCommand.ExecuteNonQuery()
-            Dim settingsTableCommand As New OleDbCommand("CREATE TABLE tblSettings (setDomain NVarchar(50), setAdminGroup NVarchar(50), setName NVarchar(50), setOverride NVarchar(50))", dbConnection)
+            Dim settingsTableCommand As New OleDbCommand("CREATE TABLE tblSettings (setDomain NVarchar(50), setAdminGroup NVarchar(50), setName NVarchar(50), setOverride NVarchar(50), setVersion NVarchar(50))", dbConnection)
             settingsTableCommand.ExecuteNonQuery()
             Dim logTableCommand As New OleDbCommand("CREATE TABLE tblLog ( logEntry MEMO , logDate datetime, logUser nVarchar(50) ) ", dbConnection)
             logTableCommand.ExecuteNonQuery()
-            Dim settingsGridCommand As New OleDbCommand("INSERT INTO tblSettings VALUES (?,?,?)", dbConnection)
-            settingsGridCommand.Parameters.AddWithValue("@adminpassword", If(adminpassword, String.Empty))
-            settingsGridCommand.Parameters.AddWithValue("@advancedadminpassword", If(advancedadminpassword, String.Empty))
+            Dim settingsGridCommand As New OleDbCommand("INSERT INTO tblSettings (setDomain, setAdminGroup, setName, setOverride, setVersion) VALUES (?,?,?,?,?)", dbConnection)
+            settingsGridCommand.Parameters.AddWithValue("@domain", If(domain, String.Empty))
+            settingsGridCommand.Parameters.AddWithValue("@adminGroup", If(adminGroup, String.Empty))
             settingsGridCommand.Parameters.AddWithValue("@dbName", If(dbName, String.Empty))
+            settingsGridCommand.Parameters.AddWithValue("@overridePassword", If(overridePassword, String.Empty))
+            settingsGridCommand.Parameters.AddWithValue("@version", ProgramVersion())
             settingsGridCommand.ExecuteNonQuery()
             dbConnection.Close()
             Return True
@@ -32,6 +35,12 @@ Public Module mDataFile
             MsgBox("mDataFile:createDatabase" & vbCrLf & ex.Message)
             Return False
         End Try
+    End Function
+    ' Checks the user's Windows logon
+    Public Function ValidateUser(ByVal username As String, ByVal password As String) As Boolean
+        Using context As New PrincipalContext(ContextType.Machine)
+            Return context.ValidateCredentials(username, password)
+        End Using
     End Function
     Public Function UserCanEdit() As Boolean
         Return True

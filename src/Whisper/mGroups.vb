@@ -130,6 +130,30 @@ Module mGroups
             Return Nothing
         End Try
     End Function
+    Public Function GetGroupPermissions(ByVal grpID As Integer) As String
+        Try
+            Dim permissionsCommand As New OleDbCommand("SELECT grpPermissions FROM tblGroups WHERE grpID = ?", dbConnection)
+            permissionsCommand.Parameters.AddWithValue("@grpID", grpID)
+            Dim permissionsReader As OleDbDataReader = permissionsCommand.ExecuteReader
+            If permissionsReader.Read() AndAlso Not IsDBNull(permissionsReader.GetValue(0)) Then Return permissionsReader.GetValue(0)
+            Return String.Empty
+        Catch ex As Exception
+            MsgBox("mGroups:GetGroupPermissions" & vbCrLf & ex.Message)
+            Return String.Empty
+        End Try
+    End Function
+    Public Function SetGroupPermissions(ByVal grpID As Integer, ByVal grpPermissions As String)
+        Try
+            Dim permissionsCommand As New OleDbCommand("UPDATE tblGroups SET grpPermissions = ? WHERE grpID = ?", dbConnection)
+            permissionsCommand.Parameters.AddWithValue("@grpPermissions", If(grpPermissions, String.Empty))
+            permissionsCommand.Parameters.AddWithValue("@grpID", grpID)
+            permissionsCommand.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            MsgBox("mGroups:SetGroupPermissions" & vbCrLf & ex.Message)
+            Return False
+        End Try
+    End Function
     Public Function GetGroupID(ByVal pwdID As Integer) As Integer
         Try
             Dim groupsIDCommand As New OleDbCommand("SELECT grpID FROM tblPasswords WHERE pwdID = " & pwdID, dbConnection)
