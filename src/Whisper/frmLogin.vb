@@ -117,7 +117,9 @@ Public Class frmLogin
     End Sub
 
     Private Sub btnCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreate.Click
-        frmNewDatabase.ShowDialog()
+        ' Not modal: Mono keeps a form open while it owns a modal dialog, so the save could not close and
+        ' reopen this window
+        frmNewDatabase.Show()
 
     End Sub
 
