@@ -64,6 +64,8 @@ static void find(const char *text, const char *section, const char *key, const c
         if (start < end && *start == '[') {
             const char *close = memchr(start, ']', end - start);
             in_section = close && same(start + 1, close, section);
+            if (in_section && !*line_end)
+                *line_end = next;
         } else if (in_section) {
             const char *equals = memchr(start, '=', end - start);
             if (equals) {
@@ -81,8 +83,6 @@ static void find(const char *text, const char *section, const char *key, const c
             if (start < end)
                 *line_end = next;
         }
-        if (in_section && !*line_end)
-            *line_end = next;
         line = next;
     }
 }
