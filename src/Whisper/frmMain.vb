@@ -107,6 +107,7 @@ Public Class frmMain
 
             ' And finally launch the form
             frmChangeGroup.ShowDialog()
+            frmChangeGroup.Dispose()
 
         End If
 
@@ -123,6 +124,7 @@ Public Class frmMain
 
             ' Display the form as a modal dialog
             frmPassword.ShowDialog()
+            frmPassword.Dispose()
 
         End If
 
@@ -171,6 +173,7 @@ Public Class frmMain
             _NewPassword = New frmPassword(ltvGroups.SelectedItems(0).Tag, 0, Nothing, ltvPasswords)
             ' ShowDialog is modal, so the main form takes no input until this form closes.
             _NewPassword.ShowDialog()
+            _NewPassword.Dispose()
 
             ' If the new password form is already open
         ElseIf _NewPassword.Visible Then
@@ -194,6 +197,7 @@ Public Class frmMain
             ' Load the rename / add form
             Dim frmLoadgroup As New frmGroup(ltvGroups.SelectedItems(0).Tag, ltvGroups.SelectedItems(0))
             frmLoadgroup.ShowDialog()
+            frmLoadgroup.Dispose()
         End If
 
     End Sub
@@ -340,6 +344,7 @@ Public Class frmMain
         Dim frmAddGroup As New frmGroup(0, Nothing)
         ' The 0 and Nothing take the place of the group id and list item that a rename passes.
         frmAddGroup.ShowDialog()
+        frmAddGroup.Dispose()
 
     End Sub
 
@@ -437,6 +442,7 @@ Public Class frmMain
         If ltvGroups.SelectedItems.Count = 1 Then
             Dim frmPermissions As New frmGroupPermission(ltvGroups.SelectedItems, ltvGroups.SelectedItems(0).Tag)
             frmPermissions.ShowDialog()
+            frmPermissions.Dispose()
         End If
     End Sub
 

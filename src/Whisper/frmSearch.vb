@@ -46,6 +46,7 @@ Public Class frmSearch
             Dim frmPassword As New frmPassword(0, ltvResults.SelectedItems(0).Tag, Nothing, Nothing)
             frmPassword.btnSave.Enabled = _canEdit
             frmPassword.ShowDialog()
+            frmPassword.Dispose()
         End If
     End Sub
 

@@ -172,6 +172,8 @@ Public Class FormsTests
                                End Sub)
             Assert.Equal("bob", opened.txtUsername.Text)
             Assert.Equal(canEdit, saving)
+            ' Disposed once closed, so the finalizer never disposes it
+            Assert.True(opened.IsDisposed)
             form.Dispose()
         Next
     End Sub

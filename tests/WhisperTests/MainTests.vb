@@ -88,15 +88,16 @@ Public Class MainTests
         Answering(Sub() form.btnAddEdit.PerformClick(), "Everyone")
         form.btnCancel.PerformClick()
 
-        Dim edit As String() = Nothing, view As String() = Nothing
+        Dim edit As String() = Nothing, view As String() = Nothing, shown As frmGroupPermission = Nothing
         Answering(Sub() main.PermissionsToolStripMenuItem1.PerformClick(), handler:=Sub(dialog)
-                                                                                      Dim shown As frmGroupPermission = dialog
+                                                                                      shown = dialog
                                                                                       edit = shown.lstEditPermission.Items.Cast(Of String).ToArray
                                                                                       view = shown.lstViewPermission.Items.Cast(Of String).ToArray
                                                                                       shown.btnCancel.PerformClick()
                                                                                   End Sub)
         Assert.Equal({"Admins"}, edit)
         Assert.Equal({"Staff"}, view)
+        Assert.True(shown.IsDisposed)
         Assert.Equal("", mGroups.GetGroupPermissions(_work))
     End Sub
 
