@@ -52,9 +52,10 @@ Namespace System.Data.OleDb
         End Sub
 
         ' Turns the Jet SQL that SQLite does not take: "int identity" keys number themselves as an
-        ' INTEGER rowid key, and "SELECT TOP n ..." becomes "SELECT ... LIMIT n".
+        ' INTEGER rowid key, "SELECT TOP n ..." becomes "SELECT ... LIMIT n", and @@IDENTITY, the key
+        ' that this connection's last insert gave, is SQLite's last_insert_rowid().
         Private Function Translate() As String
-            Dim sql As String = Regex.Replace(_sql, "\bint\s+identity\b", "INTEGER", RegexOptions.IgnoreCase)
+            Dim sql As String = Regex.Replace(_sql, "\bint\s+identity\b", "INTEGER", RegexOptions.IgnoreCase).Replace("@@IDENTITY", "last_insert_rowid()")
             Return Regex.Replace(sql, "^\s*SELECT\s+TOP\s+(\d+)\s+(.*)$", "SELECT $2 LIMIT $1", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         End Function
 
@@ -94,6 +95,7 @@ Namespace System.Data.OleDb
     End Class
 
     Public Class OleDbDataReader
+        Implements IDisposable
         Private ReadOnly _rows As List(Of Object())
         Private _index As Integer = -1
         Public ReadOnly Property FieldCount As Integer
@@ -117,6 +119,11 @@ Namespace System.Data.OleDb
         Public Function GetValue(ByVal ordinal As Integer) As Object
             Return _rows(_index)(ordinal)
         End Function
+
+        ' Closes the reader: the statement is released already, so only the rows read are let go.
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _rows.Clear()
+        End Sub
     End Class
 
 End Namespace

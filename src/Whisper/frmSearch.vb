@@ -27,18 +27,19 @@ Public Class frmSearch
         ' Group 0 searches all groups
         Dim grpID As Integer = 0
         If cbxGroup.SelectedIndex > 0 Then grpID = mGroups.GetGroupIDFromName(cbxGroup.Text)
-        Dim results As OleDb.OleDbDataReader = mPasswords.SearchPasswords(txtName.Text, txtDescription.Text, grpID)
-        If results Is Nothing Then
-            MessageBox.Show("No passwords found.", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Exit Sub
-        End If
-        ' Each row: name, description, group id, password id
-        Do While results.Read
-            Dim item As ListViewItem = ltvResults.Items.Add(results.GetValue(0).ToString)
-            item.SubItems.Add(results.GetValue(1).ToString)
-            item.SubItems.Add(mGroups.GetGroupNameFromID(results.GetValue(2)).ToString)
-            item.Tag = results.GetValue(3)
-        Loop
+        Using results As OleDb.OleDbDataReader = mPasswords.SearchPasswords(txtName.Text, txtDescription.Text, grpID)
+            If results Is Nothing Then
+                MessageBox.Show("No passwords found.", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
+            ' Each row: name, description, group id, password id
+            Do While results.Read
+                Dim item As ListViewItem = ltvResults.Items.Add(results.GetValue(0).ToString)
+                item.SubItems.Add(results.GetValue(1).ToString)
+                item.SubItems.Add(mGroups.GetGroupNameFromID(results.GetValue(2)).ToString)
+                item.Tag = results.GetValue(3)
+            Loop
+        End Using
     End Sub
 
     Private Sub ltvResults_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ltvResults.DoubleClick

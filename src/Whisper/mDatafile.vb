@@ -33,6 +33,7 @@ Public Module mDataFile
             Return True
         Catch ex As Exception
             MsgBox("mDataFile:createDatabase" & vbCrLf & ex.Message)
+            If dbConnection IsNot Nothing Then dbConnection.Close()
             Return False
         End Try
     End Function
@@ -64,13 +65,16 @@ Public Module mDataFile
             dbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path & ";User Id=admin;Password=;")
             dbConnection.Open()
             Dim dbNameCommand As New OleDbCommand("SELECT setName FROM tblSettings", dbConnection)
-            Dim dbNameRow As OleDbDataReader = dbNameCommand.ExecuteReader
+            Using dbNameRow As OleDbDataReader = dbNameCommand.ExecuteReader
 
-            dbNameRow.Read()
-            If dbNameRow.HasRows Then Return dbNameRow.GetValue(0) Else Return "Unknown"
+                dbNameRow.Read()
+                If dbNameRow.HasRows Then Return dbNameRow.GetValue(0) Else Return "Unknown"
+            End Using
         Catch ex As Exception
             MsgBox("mDataFile:getDatabaseName" & vbCrLf & ex.Message)
-            Return False
+            Return "Unknown"
+        Finally
+            dbConnection.Close()
         End Try
 
     End Function
@@ -93,7 +97,7 @@ Public Module mDataFile
             Dim ThisItem As String
             For n As Integer = 1 To nItems
                 ThisItem = ReadINI("DATABASES", "n" & n, String.Empty)
-                If InStr(ThisItem, Database) <> 0 Then
+                If InStr(ThisItem, Database & vbTab) = 1 Then
                     WriteINI("DATABASES", "n" & n, "")
                 End If
             Next
@@ -103,31 +107,35 @@ Public Module mDataFile
         End Try
 
     End Sub
-    Public Function verifyDatabase(ByVal path As String) As ConnectionType
+    Public Function verifyDatabase(ByVal path As String) As Boolean
         Try
             dbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path & ";User Id=admin;Password=;")
             dbConnection.Open()
             Dim dbVerify As New OleDbCommand("SELECT setVersion FROM tblSettings", dbConnection)
-            Dim dbVerifyRow As OleDbDataReader = dbVerify.ExecuteReader
-            If dbVerifyRow.HasRows Then
-                dbVerifyRow.Read()
-                If dbVerifyRow.GetValue(0) = ProgramVersion() Then
-                    Return True
-                Else
-                    Return False
+            Using dbVerifyRow As OleDbDataReader = dbVerify.ExecuteReader
+                If dbVerifyRow.HasRows Then
+                    dbVerifyRow.Read()
+                    If dbVerifyRow.GetValue(0) = ProgramVersion() Then
+                        Return True
+                    Else
+                        Return False
+                    End If
                 End If
-            End If
+            End Using
             Return False
         Catch ex As Exception
             MsgBox("mDataFile:verifyDatabase" & vbCrLf & ex.Message)
             Return False
+        Finally
+            dbConnection.Close()
         End Try
     End Function
     Public Function getSetting(ByVal Setting As String) As String
         Try
             Dim dbSetting As New OleDbCommand("SELECT [" & Setting.Replace("]", "") & "] FROM tblSettings", dbConnection)
-            Dim dbSettingRow As OleDbDataReader = dbSetting.ExecuteReader
-            If dbSettingRow.HasRows Then dbSettingRow.Read() : Return dbSettingRow.GetValue(0) Else Return False
+            Using dbSettingRow As OleDbDataReader = dbSetting.ExecuteReader
+                If dbSettingRow.HasRows Then dbSettingRow.Read() : Return dbSettingRow.GetValue(0) Else Return False
+            End Using
         Catch ex As Exception
             MsgBox("mDataFile:getSetting" & vbCrLf & ex.Message)
             Return False

@@ -6,8 +6,9 @@ Module mFunctions
 
             Dim words, marks, numbers As String
             Dim wordsarray(), marksarray() As String
-            Dim reader As New IO.StreamReader(Application.StartupPath & "\dictionary.txt")
-            wordsarray = reader.ReadToEnd.Split(vbNewLine)
+            Using reader As New IO.StreamReader(Application.StartupPath & "\dictionary.txt")
+                wordsarray = reader.ReadToEnd.Split(vbNewLine)
+            End Using
             marksarray = "&,!,#,$,&,*,@".Split(",")
             words = wordsarray(SecureRandomIndex(UBound(wordsarray) + 1)).Replace(vbLf, "")
             marks = marksarray(SecureRandomIndex(UBound(marksarray) + 1))

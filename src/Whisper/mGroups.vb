@@ -7,14 +7,15 @@ Module mGroups
         Try
             Dim groupIDCommand As New OleDbCommand("SELECT grpName FROM tblGroups WHERE grpID = ?", dbConnection)
             groupIDCommand.Parameters.AddWithValue("@grpID", grpID)
-            Dim groupID As OleDbDataReader = groupIDCommand.ExecuteReader
+            Using groupID As OleDbDataReader = groupIDCommand.ExecuteReader
 
-            If groupID.HasRows Then
-                groupID.Read()
-                Return groupID.GetValue(0)
-            Else
-                Return False
-            End If
+                If groupID.HasRows Then
+                    groupID.Read()
+                    Return groupID.GetValue(0)
+                Else
+                    Return False
+                End If
+            End Using
         Catch ex As Exception
             MsgBox("mGroups:GetGroupNameFromID" & vbCrLf & ex.Message)
             Return False
@@ -24,14 +25,15 @@ Module mGroups
         Try
             Dim groupNameCommand As New OleDbCommand("SELECT grpID FROM tblGroups WHERE grpName = ?", dbConnection)
             groupNameCommand.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
-            Dim groupName As OleDbDataReader = groupNameCommand.ExecuteReader
+            Using groupName As OleDbDataReader = groupNameCommand.ExecuteReader
 
-            If groupName.HasRows Then
-                groupName.Read()
-                Return groupName.GetValue(0)
-            Else
-                Return False
-            End If
+                If groupName.HasRows Then
+                    groupName.Read()
+                    Return groupName.GetValue(0)
+                Else
+                    Return False
+                End If
+            End Using
         Catch ex As Exception
             MsgBox("mGroups:GetGroupIDFromName" & vbCrLf & ex.Message)
             Return False
@@ -41,13 +43,14 @@ Module mGroups
         Try
             Dim uniqueGroupCommand As New OleDbCommand("SELECT * FROM tblGroups WHERE grpName = ?", dbConnection)
             uniqueGroupCommand.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
-            Dim uniqueGroupReader As OleDbDataReader = uniqueGroupCommand.ExecuteReader
+            Using uniqueGroupReader As OleDbDataReader = uniqueGroupCommand.ExecuteReader
 
-            If uniqueGroupReader.HasRows Then
-                Return False
-            Else
-                Return True
-            End If
+                If uniqueGroupReader.HasRows Then
+                    Return False
+                Else
+                    Return True
+                End If
+            End Using
         Catch ex As Exception
             MsgBox("mGroups:UniqueGroup" & vbCrLf & ex.Message)
             Return False
@@ -69,8 +72,9 @@ Module mGroups
         Try
 
             Dim GroupContainsCommand As New OleDbCommand("SELECT pwdID FROM tblPasswords WHERE grpID = " & grpID, dbConnection)
-            Dim GroupContainsReader As OleDbDataReader = GroupContainsCommand.ExecuteReader
-            If GroupContainsReader.HasRows Then Return True Else Return False
+            Using GroupContainsReader As OleDbDataReader = GroupContainsCommand.ExecuteReader
+                If GroupContainsReader.HasRows Then Return True Else Return False
+            End Using
         Catch ex As Exception
             MsgBox("mGroups:GroupContains" & vbCrLf & ex.Message)
             Return False
@@ -93,10 +97,11 @@ Module mGroups
             Dim NewGroupCmd As New OleDbCommand("INSERT INTO tblGroups (grpName)  VALUES (?)", dbConnection)
             NewGroupCmd.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
             NewGroupCmd.ExecuteNonQuery()
-            NewGroupCmd = New OleDbCommand("SELECT TOP 1 grpID FROM tblGroups ORDER BY grpID DESC", dbConnection)
-            Dim NewRow As OleDbDataReader = NewGroupCmd.ExecuteReader()
-            NewRow.Read()
-            Return NewRow.GetValue(0)
+            NewGroupCmd = New OleDbCommand("SELECT @@IDENTITY", dbConnection)
+            Using NewRow As OleDbDataReader = NewGroupCmd.ExecuteReader()
+                NewRow.Read()
+                Return NewRow.GetValue(0)
+            End Using
         Catch ex As Exception
             MsgBox("mGroup:CreateGroup" & vbCrLf & ex.Message)
             Return False
@@ -106,11 +111,12 @@ Module mGroups
         Dim groupNames As New ArrayList
         Try
             Dim groupNamesCommand As New OleDbCommand("SELECT grpName FROM tblGroups", dbConnection)
-            Dim groupNamesReader As OleDbDataReader = groupNamesCommand.ExecuteReader
-            Do While groupNamesReader.Read
-                groupNames.Add(groupNamesReader.GetValue(0))
-            Loop
-            Return groupNames
+            Using groupNamesReader As OleDbDataReader = groupNamesCommand.ExecuteReader
+                Do While groupNamesReader.Read
+                    groupNames.Add(groupNamesReader.GetValue(0))
+                Loop
+                Return groupNames
+            End Using
         Catch ex As Exception
             MsgBox("mGroups:GetGroupNames" & vbCrLf & ex.Message)
             Return Nothing
@@ -120,11 +126,12 @@ Module mGroups
         Dim groupIDs As New ArrayList
         Try
             Dim groupIDsCommand As New OleDbCommand("SELECT grpID FROM tblGroups", dbConnection)
-            Dim groupIDsReader As OleDbDataReader = groupIDsCommand.ExecuteReader
-            Do While groupIDsReader.Read
-                groupIDs.Add(groupIDsReader.GetValue(0))
-            Loop
-            Return groupIDs
+            Using groupIDsReader As OleDbDataReader = groupIDsCommand.ExecuteReader
+                Do While groupIDsReader.Read
+                    groupIDs.Add(groupIDsReader.GetValue(0))
+                Loop
+                Return groupIDs
+            End Using
         Catch ex As Exception
             MsgBox("mGroups:GetGroupIDs" & vbCrLf & ex.Message)
             Return Nothing
@@ -134,9 +141,10 @@ Module mGroups
         Try
             Dim permissionsCommand As New OleDbCommand("SELECT grpPermissions FROM tblGroups WHERE grpID = ?", dbConnection)
             permissionsCommand.Parameters.AddWithValue("@grpID", grpID)
-            Dim permissionsReader As OleDbDataReader = permissionsCommand.ExecuteReader
-            If permissionsReader.Read() AndAlso Not IsDBNull(permissionsReader.GetValue(0)) Then Return permissionsReader.GetValue(0)
-            Return String.Empty
+            Using permissionsReader As OleDbDataReader = permissionsCommand.ExecuteReader
+                If permissionsReader.Read() AndAlso Not IsDBNull(permissionsReader.GetValue(0)) Then Return permissionsReader.GetValue(0)
+                Return String.Empty
+            End Using
         Catch ex As Exception
             MsgBox("mGroups:GetGroupPermissions" & vbCrLf & ex.Message)
             Return String.Empty
@@ -157,9 +165,10 @@ Module mGroups
     Public Function GetGroupID(ByVal pwdID As Integer) As Integer
         Try
             Dim groupsIDCommand As New OleDbCommand("SELECT grpID FROM tblPasswords WHERE pwdID = " & pwdID, dbConnection)
-            Dim groupsID As OleDbDataReader = groupsIDCommand.ExecuteReader
-            groupsID.Read()
-            Return groupsID.GetValue(0)
+            Using groupsID As OleDbDataReader = groupsIDCommand.ExecuteReader
+                groupsID.Read()
+                Return groupsID.GetValue(0)
+            End Using
         Catch ex As Exception
             MsgBox("mGroups:GetGroupID" & vbCrLf & ex.Message)
             Return Nothing

@@ -41,7 +41,7 @@ Module mPasswords
             dbCmd.Parameters.AddWithValue("?", If(pwdDescription, String.Empty))
             dbCmd.Parameters.AddWithValue("?", If(pwdUsername, String.Empty))
             dbCmd.Parameters.AddWithValue("?", If(pwdPassword, String.Empty))
-            dbCmd.Parameters.AddWithValue("?", CStr(Now()))
+            dbCmd.Parameters.AddWithValue("?", CStr(Now().ToUniversalTime))
             dbCmd.Parameters.AddWithValue("?", If(My.User.Name, String.Empty))
             dbCmd.ExecuteNonQuery()
             Return True
@@ -68,12 +68,12 @@ Module mPasswords
             dbCmd.Parameters.AddWithValue("?", If(My.User.Name, String.Empty))
             dbCmd.ExecuteNonQuery()
             'get the last pwdID added
-            dbCmd = New OleDb.OleDbCommand("SELECT TOP 1 pwdID FROM tblPasswords " _
-                                    & "ORDER BY pwdID DESC", _
+            dbCmd = New OleDb.OleDbCommand("SELECT @@IDENTITY", _
                                     dbConnection)
-            Dim dbReader As OleDb.OleDbDataReader = dbCmd.ExecuteReader()
-            dbReader.Read()
-            Return dbReader.GetValue(0)
+            Using dbReader As OleDb.OleDbDataReader = dbCmd.ExecuteReader()
+                dbReader.Read()
+                Return dbReader.GetValue(0)
+            End Using
         Catch ex As Exception
             MsgBox("mPasswords:CreatePassword" & vbCrLf & ex.Message)
             Return False
@@ -86,11 +86,12 @@ Module mPasswords
             Dim dbCmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * FROM tblPasswords " _
                 & "WHERE pwdID=" & pwdID _
                 , dbConnection)
-            Dim dbReader As OleDb.OleDbDataReader = dbCmd.ExecuteReader()
-            dbReader.Read()
-            For i = 0 To dbReader.FieldCount - 1
-                pwdArray.Add(dbReader.GetValue(i))
-            Next
+            Using dbReader As OleDb.OleDbDataReader = dbCmd.ExecuteReader()
+                dbReader.Read()
+                For i = 0 To dbReader.FieldCount - 1
+                    pwdArray.Add(dbReader.GetValue(i))
+                Next
+            End Using
             Return pwdArray
         Catch ex As Exception
             MsgBox("mPasswords:GetPassword" & vbCrLf & ex.Message)
@@ -102,17 +103,18 @@ Module mPasswords
         Dim pwdArray As ArrayList = New ArrayList
         Try
             Dim dbCmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * FROM tblPasswords WHERE grpID=" & grpID, dbConnection)
-            Dim dbReader As OleDb.OleDbDataReader = dbCmd.ExecuteReader()
-            Do While dbReader.Read
-                Dim pwdString As String = String.Empty
-                For i = 0 To dbReader.FieldCount - 1
-                    pwdString = pwdString & dbReader.GetValue(i)
-                    If i <> dbReader.FieldCount - 1 Then
-                        pwdString = pwdString & vbTab
-                    End If
-                Next
-                pwdArray.Add(pwdString)
-            Loop
+            Using dbReader As OleDb.OleDbDataReader = dbCmd.ExecuteReader()
+                Do While dbReader.Read
+                    Dim pwdString As String = String.Empty
+                    For i = 0 To dbReader.FieldCount - 1
+                        pwdString = pwdString & dbReader.GetValue(i)
+                        If i <> dbReader.FieldCount - 1 Then
+                            pwdString = pwdString & vbTab
+                        End If
+                    Next
+                    pwdArray.Add(pwdString)
+                Loop
+            End Using
             Return pwdArray
         Catch ex As Exception
             MsgBox("mPasswords:GetPasswords" & vbCrLf & ex.Message)
@@ -143,6 +145,9 @@ Module mPasswords
 
             If schDescription.Length > 0 Then
                 dbCmdText = dbCmdText & " pwdDescription LIKE ? "
+            ElseIf schName.Length = 0 Then
+                'nothing to match, every password
+                dbCmdText = dbCmdText & " 1=1 "
             End If
 
             Dim dbCmd As OleDb.OleDbCommand = New OleDb.OleDbCommand(dbCmdText, dbConnection)
@@ -159,6 +164,7 @@ Module mPasswords
                 Return Nothing
             End If
         Catch ex As Exception
+            MsgBox("mPasswords:SearchPasswords" & vbCrLf & ex.Message)
             Return Nothing
         End Try
     End Function
@@ -192,21 +198,17 @@ Module mPasswords
                             Case 0 'only a name, create a blank password
                                 frmImport.txtLog.Text = frmImport.txtLog.Text & vbCrLf & "No username and password for '" & csvLine _
                                                         & "', please update manually."
-                                CreatePassword(CleanCSV(Split(csvLine, ",")(0)), grpId, String.Empty, "NONE", "NONE")
-                                cntLineSucc += 1
+                                If CreatePassword(CleanCSV(Split(csvLine, ",")(0)), grpId, String.Empty, "NONE", "NONE") = False Then cntLineFail += 1 Else cntLineSucc += 1
                             Case 1
                                 frmImport.txtLog.Text = frmImport.txtLog.Text & vbCrLf & "No username and password for '" & csvLine _
                                                         & "', please update manually."
-                                CreatePassword(CleanCSV(Split(csvLine, ",")(0)), grpId, CleanCSV(Split(csvLine, ",")(1)), "NONE", "NONE")
-                                cntLineSucc += 1
+                                If CreatePassword(CleanCSV(Split(csvLine, ",")(0)), grpId, CleanCSV(Split(csvLine, ",")(1)), "NONE", "NONE") = False Then cntLineFail += 1 Else cntLineSucc += 1
                             Case 2 'no password specified
                                 frmImport.txtLog.Text = frmImport.txtLog.Text & vbCrLf & "No password for '" & csvLine & "', please update manually."
-                                CreatePassword(CleanCSV(Split(csvLine, ",")(0)), grpId, CleanCSV(Split(csvLine, ",")(1)), CleanCSV(Split(csvLine, ",")(2)), "NONE")
-                                cntLineSucc += 1
+                                If CreatePassword(CleanCSV(Split(csvLine, ",")(0)), grpId, CleanCSV(Split(csvLine, ",")(1)), CleanCSV(Split(csvLine, ",")(2)), "NONE") = False Then cntLineFail += 1 Else cntLineSucc += 1
                             Case Is >= 3 'name, description username, password fine
                                 frmImport.txtLog.Text = frmImport.txtLog.Text & vbCrLf & "'" & csvLine & "', imported successfully."
-                                CreatePassword(CleanCSV(Split(csvLine, ",")(0)), grpId, CleanCSV(Split(csvLine, ",")(1)), CleanCSV(Split(csvLine, ",")(2)), CleanCSV(Split(csvLine, ",")(3)))
-                                cntLineSucc += 1
+                                If CreatePassword(CleanCSV(Split(csvLine, ",")(0)), grpId, CleanCSV(Split(csvLine, ",")(1)), CleanCSV(Split(csvLine, ",")(2)), CleanCSV(Split(csvLine, ",")(3))) = False Then cntLineFail += 1 Else cntLineSucc += 1
                             Case Else
                                 frmImport.txtLog.Text = frmImport.txtLog.Text & vbCrLf & "'" & csvLine & "', not enough fields."
                                 cntLineFail += 1
@@ -214,6 +216,7 @@ Module mPasswords
                     End If
                 End If
             Loop
+            csvReader.Close()
             frmImport.txtLog.Text = frmImport.txtLog.Text & vbCrLf & "Imported " & cntLineSucc & " passwords and " & cntLineFail & " failed."
             Return True
         Catch ex As Exception

@@ -30,6 +30,7 @@ Public Class DatabaseTests
         Assert.True(IO.File.Exists(file))
         Assert.True(CBool(mDataFile.verifyDatabase(file)))
         Assert.Equal("My DB-1", mDataFile.getDatabaseName(file))
+        mDataFile.connectDatabase(file, User, Password)
         Assert.Equal("CORP", mDataFile.getSetting("setDomain"))
         Assert.Equal("Admins", mDataFile.getSetting("setAdminGroup"))
         Assert.Equal("override", mDataFile.getSetting("setOverride"))
@@ -61,15 +62,17 @@ Public Class DatabaseTests
         mDataFile.AddDatabase(file)
         ' A repeated entry is listed once and blanked in settings.ini
         mDataFile.AddDatabase(file)
+        mDataFile.AddDatabase(NewDatabase("Accounts Old"))
 
         Dim form As frmLogin = Login()
-        Assert.Equal({"Accounts"}, form.cbxDatabase.Items.Cast(Of String))
+        Assert.Equal({"Accounts", "Accounts Old"}, form.cbxDatabase.Items.Cast(Of String))
         mFileAccess.OpenFile(Path.Combine(_folder, "settings.ini"))
         Assert.Equal("", mFileAccess.ReadINI("DATABASES", "n2", "missing"))
 
         form.cbxDatabase.Text = "Accounts"
         form.btnDelete.PerformClick()
-        Assert.Empty(form.cbxDatabase.Items)
+        ' Only the entry of that name goes
+        Assert.Equal({"Accounts Old"}, form.cbxDatabase.Items.Cast(Of String))
         form.Dispose()
     End Sub
 

@@ -147,8 +147,10 @@ Public Class FormsTests
         Assert.Equal({"Bank card/Credit/Work"}, search("bank", "", "Work"))
         Assert.Equal({"Bank/Savings account/Mail", "Forum/Savings forum/Work"}, search("", "savings", "All Groups"))
         Assert.Equal({"Forum/Savings forum/Work"}, search("for", "sav", "All Groups"))
+        ' With neither a name nor a description every password of the group is found
+        Assert.Equal({"Bank card/Credit/Work", "Forum/Savings forum/Work"}, search("", "", "Work"))
         Dim found As String() = Nothing
-        Assert.Equal({"Search"}, Answering(Sub() found = search("", "", "All Groups")))
+        Assert.Equal({"Search"}, Answering(Sub() found = search("none", "", "All Groups")))
         Assert.Empty(found)
         form.Dispose()
     End Sub

@@ -16,7 +16,6 @@ Friend Module TestSupport
     Friend Function ProgramFolder() As String
         Dim folder As String = Application.StartupPath
         Directory.CreateDirectory(Path.Combine(folder, "logs"))
-        ' Copied once: RandomPassword leaves the file open
         If Not File.Exists(Path.Combine(folder, "dictionary.txt")) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dictionary.txt"), Path.Combine(folder, "dictionary.txt"))
         File.Delete(Path.Combine(folder, "settings.ini"))
         ' The logon stand-in's accounts file beside the program
