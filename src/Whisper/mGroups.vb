@@ -93,7 +93,6 @@ Module mGroups
     End Function
     Public Function CreateGroup(ByVal grpName As String)
         Try
-            Dim timeCreated As DateTime = Now
             Dim NewGroupCmd As New OleDbCommand("INSERT INTO tblGroups (grpName)  VALUES (?)", dbConnection)
             NewGroupCmd.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
             NewGroupCmd.ExecuteNonQuery()
