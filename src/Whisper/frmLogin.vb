@@ -11,17 +11,17 @@ Public Class frmLogin
         If cbxDatabase.Text <> "" Or cbxDatabase.Text.EndsWith("...") Then
             ' This index is valid only because databaseLocation and the combo items are filled and
             ' cleared together in LoadDatabases.
-            Dim dblResult As Integer = connectDatabase(databaseLocation(cbxDatabase.SelectedIndex), txtUsername.Text, txtPassword.Text)
-            ' 2 means logged in, 1 means the database has no users yet, and any other value is
-            ' treated as a wrong password.
-            Select Case dblResult
-                Case 2 ' success
+            Dim loginResult As Integer = connectDatabase(databaseLocation(cbxDatabase.SelectedIndex), txtUsername.Text, txtPassword.Text)
+            ' AdvancedAdmin means logged in, Admin means the database has no users yet, and any
+            ' other value is treated as a wrong password.
+            Select Case loginResult
+                Case ConnectionType.AdvancedAdmin ' success
                     frmMain.Show()
                     MsgBox(getSetting("setDomain"))
                     OpenFile(Application.StartupPath & "\settings.ini")
                     WriteINI("SETTINGS", "LAST DATABASE", cbxDatabase.Text)
                     Me.Close()
-                Case 1 ' no users exist
+                Case ConnectionType.Admin ' no users exist
                     Dim searchForm As New frmSearch(False)
                     searchForm.Show()
                     Me.Close()
