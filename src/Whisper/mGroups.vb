@@ -7,11 +7,11 @@ Module mGroups
         Try
             Dim groupIDCommand As New OleDbCommand("SELECT grpName FROM tblGroups WHERE grpID = ?", dbConnection)
             groupIDCommand.Parameters.AddWithValue("@grpID", grpID)
-            Using groupID As OleDbDataReader = groupIDCommand.ExecuteReader
+            Using groupNameReader As OleDbDataReader = groupIDCommand.ExecuteReader
 
-                If groupID.HasRows Then
-                    groupID.Read()
-                    Return groupID.GetValue(0)
+                If groupNameReader.HasRows Then
+                    groupNameReader.Read()
+                    Return groupNameReader.GetValue(0)
                 Else
                     Return False
                 End If
@@ -25,11 +25,11 @@ Module mGroups
         Try
             Dim groupNameCommand As New OleDbCommand("SELECT grpID FROM tblGroups WHERE grpName = ?", dbConnection)
             groupNameCommand.Parameters.AddWithValue("@grpName", If(grpName, String.Empty))
-            Using groupName As OleDbDataReader = groupNameCommand.ExecuteReader
+            Using groupIDReader As OleDbDataReader = groupNameCommand.ExecuteReader
 
-                If groupName.HasRows Then
-                    groupName.Read()
-                    Return groupName.GetValue(0)
+                If groupIDReader.HasRows Then
+                    groupIDReader.Read()
+                    Return groupIDReader.GetValue(0)
                 Else
                     Return False
                 End If
@@ -164,9 +164,9 @@ Module mGroups
     Public Function GetGroupID(ByVal pwdID As Integer) As Integer
         Try
             Dim groupsIDCommand As New OleDbCommand("SELECT grpID FROM tblPasswords WHERE pwdID = " & pwdID, dbConnection)
-            Using groupsID As OleDbDataReader = groupsIDCommand.ExecuteReader
-                groupsID.Read()
-                Return groupsID.GetValue(0)
+            Using groupIDReader As OleDbDataReader = groupsIDCommand.ExecuteReader
+                groupIDReader.Read()
+                Return groupIDReader.GetValue(0)
             End Using
         Catch ex As Exception
             MsgBox("mGroups:GetGroupID" & vbCrLf & ex.Message)
