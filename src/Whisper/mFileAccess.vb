@@ -23,17 +23,14 @@ Module mFileAccess
 
     Public Function ReadINI(ByVal section As String, ByVal field As String, Optional ByVal defaultvalue As String = "") As String
 
-        Dim l As Integer
         Dim s As StringBuilder
-        Dim retval As String
 
         If Not INIFile = String.Empty Then
 
             Try
                 s = New StringBuilder(500)
-                l = GetPrivateProfileString(section, field, defaultvalue, s, s.Capacity, INIFile)
-                retval = s.ToString
-                Return Decrypt(retval)
+                GetPrivateProfileString(section, field, defaultvalue, s, s.Capacity, INIFile)
+                Return Decrypt(s.ToString)
             Catch ex As Exception
                 Throw New Exception("ReadINI: Cannot read ini")
             End Try
