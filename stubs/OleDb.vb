@@ -52,11 +52,10 @@ Namespace System.Data.OleDb
         End Sub
 
         ' Turns the Jet SQL that SQLite does not take: "int identity" keys number themselves as an
-        ' INTEGER rowid key, "SELECT TOP n ..." becomes "SELECT ... LIMIT n", and @@IDENTITY, the key
-        ' that this connection's last insert gave, is SQLite's last_insert_rowid().
+        ' INTEGER rowid key, and @@IDENTITY, the key that this connection's last insert gave, is
+        ' SQLite's last_insert_rowid().
         Private Function Translate() As String
-            Dim sql As String = Regex.Replace(_sql, "\bint\s+identity\b", "INTEGER", RegexOptions.IgnoreCase).Replace("@@IDENTITY", "last_insert_rowid()")
-            Return Regex.Replace(sql, "^\s*SELECT\s+TOP\s+(\d+)\s+(.*)$", "SELECT $2 LIMIT $1", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            Return Regex.Replace(_sql, "\bint\s+identity\b", "INTEGER", RegexOptions.IgnoreCase).Replace("@@IDENTITY", "last_insert_rowid()")
         End Function
 
         Private Function Create() As SqliteCommand
