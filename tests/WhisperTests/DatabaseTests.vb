@@ -28,7 +28,7 @@ Public Class DatabaseTests
         ' The file takes the letters and digits of the name
         Dim file As String = Path.Combine(location, "MyDB1.mdb")
         Assert.True(IO.File.Exists(file))
-        Assert.True(CBool(mDataFile.verifyDatabase(file)))
+        Assert.True(mDataFile.verifyDatabase(file))
         Assert.Equal("My DB-1", mDataFile.getDatabaseName(file))
         mDataFile.connectDatabase(file, User, Password)
         Assert.Equal("CORP", mDataFile.getSetting("setDomain"))
@@ -58,7 +58,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub AddListsAVerifiedDatabaseAndRemoveTakesItOff()
         Dim file As String = NewDatabase("Accounts")
-        Assert.True(CBool(mDataFile.verifyDatabase(file)))
+        Assert.True(mDataFile.verifyDatabase(file))
         mDataFile.AddDatabase(file)
         ' A repeated entry is listed once and blanked in settings.ini
         mDataFile.AddDatabase(file)
@@ -82,7 +82,7 @@ Public Class DatabaseTests
         Dim command As New Data.OleDb.OleDbCommand("UPDATE tblSettings SET setVersion = ?", mDataFile.dbConnection)
         command.Parameters.AddWithValue("@version", "0.1")
         command.ExecuteNonQuery()
-        Assert.False(CBool(mDataFile.verifyDatabase(file)))
+        Assert.False(mDataFile.verifyDatabase(file))
 
         Dim text As String = Path.Combine(Path.GetDirectoryName(file), "notes.mdb")
         IO.File.WriteAllText(text, "not a database")
